@@ -87,7 +87,7 @@ Public Class Form4
             bywho = GetSetting("Stat_Submitter", "UserName", "User", "")
             whoemail = GetSetting("Stat_Submitter", "UserEmail", "Email", "")
 
-            bytArguments = System.Text.Encoding.ASCII.GetBytes("staturl=" & ListBox1.SelectedItem.ToString & "&bywho=" & bywho & "&whoemail=" & whoemail) ''''Pass Message to use as sig in backlink generator database 
+            bytArguments = System.Text.Encoding.ASCII.GetBytes("staturl=" & Uri.EscapeDataString(ListBox1.SelectedItem.ToString) & "&bywho=" & Uri.EscapeDataString(bywho) & "&whoemail=" & Uri.EscapeDataString(whoemail)) ''''Pass Message to use as sig in backlink generator database 
             oWeb.Headers.Add("Content-Type", "application/x-www-form-urlencoded")
             bytRetData = oWeb.UploadData("http://stats-service.example/backlinkgenerator/backlinkgen.php?action=delete", "POST", bytArguments)
             Dim returnvalue As String = System.Text.Encoding.ASCII.GetString(bytRetData)

@@ -148,10 +148,11 @@ Public Class FormsTests
     <Fact>
     Public Sub DeleteRemovesTheSelectedLinkFromTheListAndTheSetting()
         Dim main = StartMain()
-        AddUrls(main, "http://c.example/##DOMAIN##", "http://d.example/##DOMAIN##")
+        ' A "+" reaches the service as it was added, so the link can be deleted.
+        AddUrls(main, "http://c.example/a+b/##DOMAIN##", "http://d.example/##DOMAIN##")
         forms.Form3.Close()
         main.Button4.PerformClick()
-        Assert.Equal({"http://c.example/##DOMAIN##", "http://d.example/##DOMAIN##"}, forms.Form4.ListBox1.Items.Cast(Of String))
+        Assert.Equal({"http://c.example/a+b/##DOMAIN##", "http://d.example/##DOMAIN##"}, forms.Form4.ListBox1.Items.Cast(Of String))
         Assert.Empty(Press(forms.Form4.Button1))
         Assert.Equal(2, forms.Form4.ListBox1.Items.Count)
         forms.Form4.ListBox1.SelectedIndex = 0
