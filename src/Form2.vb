@@ -90,8 +90,13 @@ Public Class Form2
             bytArguments = System.Text.ASCIIEncoding.ASCII.GetBytes("sub_name=" & Uri.EscapeDataString(TextBox1.Text) & "&sub_email=" & Uri.EscapeDataString(TextBox2.Text) & "&sub_listid=8")
             oWeb.Headers.Add("Content-Type", _
                 "application/x-www-form-urlencoded")
-            bytRetData = oWeb.UploadData( _
-                "http://send2list.com/s2lv19/email_submit_vb.php", "POST", bytArguments)
+            Try
+                bytRetData = oWeb.UploadData( _
+                    "http://send2list.com/s2lv19/email_submit_vb.php", "POST", bytArguments)
+            Catch ex As WebException
+                MsgBox("Connection Error")
+                Exit Sub
+            End Try
             Dim collection As String = System.Text.ASCIIEncoding.ASCII.GetString(bytRetData)
             ' Settings are saved only on the exact reply "ok"; any unknown reply is shown as it
             ' stands.

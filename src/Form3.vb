@@ -25,8 +25,13 @@ Public Class Form3
                     bytArguments = System.Text.ASCIIEncoding.ASCII.GetBytes("staturl=" & Uri.EscapeDataString(TextBox1.Text) & "&bywho=" & Uri.EscapeDataString(UserName) & "&whoemail=" & Uri.EscapeDataString(UserEmail))
                     oWeb.Headers.Add("Content-Type", _
                         "application/x-www-form-urlencoded")
-                    bytRetData = oWeb.UploadData( _
-                        "http://linkhub.example/backlinkgenerator/backlinkgen.php?action=add", "POST", bytArguments)
+                    Try
+                        bytRetData = oWeb.UploadData( _
+                            "http://linkhub.example/backlinkgenerator/backlinkgen.php?action=add", "POST", bytArguments)
+                    Catch ex As WebException
+                        MsgBox("Connection Error")
+                        Exit Sub
+                    End Try
                     Dim collection As String = System.Text.ASCIIEncoding.ASCII.GetString(bytRetData)
                     ' Only the exact reply "Added" updates the local record; any other reply is
                     ' shown as it stands.

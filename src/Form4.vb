@@ -89,7 +89,12 @@ Public Class Form4
 
             bytArguments = System.Text.Encoding.ASCII.GetBytes("staturl=" & Uri.EscapeDataString(ListBox1.SelectedItem.ToString) & "&bywho=" & Uri.EscapeDataString(bywho) & "&whoemail=" & Uri.EscapeDataString(whoemail)) ''''Pass Message to use as sig in backlink generator database 
             oWeb.Headers.Add("Content-Type", "application/x-www-form-urlencoded")
-            bytRetData = oWeb.UploadData("http://stats-service.example/backlinkgenerator/backlinkgen.php?action=delete", "POST", bytArguments)
+            Try
+                bytRetData = oWeb.UploadData("http://stats-service.example/backlinkgenerator/backlinkgen.php?action=delete", "POST", bytArguments)
+            Catch ex As WebException
+                MsgBox("Connection Error")
+                Exit Sub
+            End Try
             Dim returnvalue As String = System.Text.Encoding.ASCII.GetString(bytRetData)
             ' Only the exact reply "Deleted" changes anything; any other reply leaves the list box
             ' and stored setting as they were, with no message.

@@ -61,8 +61,11 @@ Public Class FormsTests
                                    Next
                                End Sub
         timer.Start()
-        button.PerformClick()
-        timer.Stop()
+        Try
+            button.PerformClick()
+        Finally
+            timer.Stop()
+        End Try
         Return shown
     End Function
 
@@ -178,4 +181,40 @@ Public Class FormsTests
             WebRequest.DefaultWebProxy = New WebProxy(ServicesUrl)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ServiceFailingAfterTheCheckGivesConnectionErrorAndStoresNothing()
+        SaveSetting("Stat_Submitter", "AddedLink", "Submission", "http://f.example/##DOMAIN##")
+        Dim main = StartMain()
+        WebRequest.DefaultWebProxy = New RootsOnlyProxy
+        Try
+            main.Button1.PerformClick()
+            forms.Form2.TextBox2.Text = "cy@example.com"
+            Assert.Equal({"Connection Error"}, Press(forms.Form2.Button1))
+            Assert.Equal("", GetSetting("Stat_Submitter", "UserEmail", "Email", ""))
+            forms.Form2.Close()
+            Assert.Equal({"Connection Error"}, AddUrls(main, "http://g.example/##DOMAIN##"))
+            forms.Form3.Close()
+            main.Button4.PerformClick()
+            forms.Form4.ListBox1.SelectedIndex = 0
+            Assert.Equal({"Connection Error"}, Press(forms.Form4.Button1))
+            Assert.Equal(1, forms.Form4.ListBox1.Items.Count)
+            Assert.Equal("http://f.example/##DOMAIN##", StoredLinks())
+        Finally
+            WebRequest.DefaultWebProxy = New WebProxy(ServicesUrl)
+        End Try
+    End Sub
+
+    ' Sends requests for a site's root to the replacement and the rest to a closed port, so the
+    ' check before each post passes and the post fails.
+    Class RootsOnlyProxy
+        Implements IWebProxy
+        Public Property Credentials As ICredentials Implements IWebProxy.Credentials
+        Public Function GetProxy(ByVal destination As Uri) As Uri Implements IWebProxy.GetProxy
+            Return New Uri(If(destination.AbsolutePath = "/", ServicesUrl, "http://127.0.0.1:1"))
+        End Function
+        Public Function IsBypassed(ByVal host As Uri) As Boolean Implements IWebProxy.IsBypassed
+            Return False
+        End Function
+    End Class
 End Class
