@@ -65,12 +65,13 @@ Public Class Form3
     End Sub
     Function GetPageHTML(ByVal URL As String, _
     Optional ByVal TimeoutSeconds As Integer = 10) As String
+        Dim objResponse As System.Net.WebResponse = Nothing
         Try
             Dim objRequest As System.Net.WebRequest = System.Net.HttpWebRequest.Create(URL)
 
             objRequest.Timeout = TimeoutSeconds * 1000
 
-            Dim objResponse As System.Net.WebResponse = objRequest.GetResponse
+            objResponse = objRequest.GetResponse
             Dim oSR As System.IO.StreamReader = _
                 New System.IO.StreamReader(objResponse.GetResponseStream, _
                 System.Text.Encoding.GetEncoding("utf-8"))
@@ -79,6 +80,7 @@ Public Class Form3
 
             If Not objResponse Is Nothing Then objResponse.Close()
         Catch ex As Exception
+            If Not objResponse Is Nothing Then objResponse.Close()
             GetPageHTML = ""
         End Try
     End Function

@@ -33,13 +33,14 @@ Public Class Form4
     End Function
 
     Public Function GetPageHTML(ByVal URL As String, Optional ByVal TimeoutSeconds As Integer = 10) As String
+        Dim objResp As System.Net.WebResponse = Nothing
         Try
 
             Dim objWebReq As System.Net.WebRequest = System.Net.WebRequest.Create(URL)
             ' Timeout is in milliseconds, so 10 seconds becomes 10000.
             objWebReq.Timeout = TimeoutSeconds * 1000
 
-            Dim objResp As System.Net.WebResponse = objWebReq.GetResponse
+            objResp = objWebReq.GetResponse
             Dim sr As System.IO.StreamReader = _
             New System.IO.StreamReader(objResp.GetResponseStream, System.Text.Encoding.GetEncoding("utf-8"))
             GetPageHTML = sr.ReadToEnd
@@ -48,6 +49,7 @@ Public Class Form4
             End If
 
         Catch
+            If Not objResp Is Nothing Then objResp.Close()
             GetPageHTML = ""
         End Try
     End Function
